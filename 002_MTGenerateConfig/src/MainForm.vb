@@ -92,7 +92,7 @@ Public Class MainForm
 						ChannelNumCount = ChannelNumCount + 1
 						channelwriter.WriteStartElement("Channel")
 						channelwriter.WriteAttributeString("Number", ChannelNum)
-						channelwriter.WriteAttributeString("Color", "White")
+						channelwriter.WriteAttributeString("Color", "Multi")
 						channelwriter.WriteAttributeString("OutputChannel", ChannelNumCount)
 						channelwriter.WriteEndElement()
 					next
@@ -146,7 +146,7 @@ Public Class MainForm
 							ChannelNumCount = ChannelNumCount + 1
 							channelwriter.WriteStartElement("Channel")
 							channelwriter.WriteAttributeString("Number", ChannelNum)
-							channelwriter.WriteAttributeString("Color", "White")
+							channelwriter.WriteAttributeString("Color", "Multi")
 							channelwriter.WriteAttributeString("OutputChannel", ChannelNumCount)
 							channelwriter.WriteEndElement()
 						end If
@@ -298,7 +298,7 @@ Public Class MainForm
 					writer.WriteStartElement("step")
 					writer.WriteAttributeString("index", ChannelNum)
 					WriteDefaultChannel(writer,ChannelNum,1,50,150)	
-					WriteDefaultChannel(writer,NumberWhite.Text - ChannelNum + 1,2,50,150)	
+					WriteDefaultChannel(writer,NumberWhite.Text - ChannelNum + 1,4,50,150)	
 					writer.WriteEndElement()
 				next
 				writer.WriteEndElement()
