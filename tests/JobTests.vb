@@ -5,9 +5,7 @@ Public Class JobTests
     Public Sub G1_GoWritesChannelMapAndPatternLibrary()
         Assert.Equal({"All Done!...Ready to go"}, Generate("2", "1", "0", "0", "0"))
 
-        Dim channels = XDocument.Load(Path.Combine(Folder, "mtchannels.xml")).Root.Elements("Channel").
-            Select(Function(c) c.@Color & c.@Number & ">" & c.@OutputChannel)
-        Assert.Equal({"White1>1", "White2>2", "Red1>3"}, channels)
+        Assert.Equal({"White1>1", "White2>2", "Red1>3"}, Channels())
         Dim first = XDocument.Load(Path.Combine(Folder, "mt.xml")).Root.Element("entry")
         Assert.Equal("Whirling Dervish", first.@Name)
         Assert.Equal({"2"}, first.Elements("step")(1).Elements("channel").Select(Function(c) c.@Number))

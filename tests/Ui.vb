@@ -53,6 +53,12 @@ Public Module Ui
         End Using
     End Function
 
+    ''' <summary>The channel map that GO wrote, as Color, Number and OutputChannel.</summary>
+    Public Function Channels() As IEnumerable(Of String)
+        Return XDocument.Load(Path.Combine(Folder, "mtchannels.xml")).Root.Elements("Channel").
+            Select(Function(c) c.@Color & c.@Number & ">" & c.@OutputChannel)
+    End Function
+
     ''' <summary>Starts MegaTree Maker on the files in this folder.</summary>
     Public Function Maker() As TestVMProject.MainForm
         Dim m As New TestVMProject.MainForm()

@@ -437,6 +437,7 @@ Public Class MainForm
             Else
                 timeoffset += Int(IterationCorrection.Text)
             End If
+            timeinms = timeoffset
         Next
 
         Dim a As Integer
