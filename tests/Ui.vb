@@ -7,7 +7,8 @@ Public Module Ui
 
     ''' <summary>
     ''' Runs the action while a timer closes every form that is not one of the test's own, as a
-    ''' user closes a message box; returns the texts of the boxes closed.
+    ''' user closes a message box; returns the texts of the boxes closed (Mono's message box
+    ''' form keeps its text in the field msgbox_text).
     ''' </summary>
     Public Function Messages(action As Action, ParamArray own() As Form) As List(Of String)
         Dim texts As New List(Of String)
