@@ -82,6 +82,15 @@ Public Class JobTests
             Assert.StartsWith("255,255,255,255,255,255,241,227,", rows(0))
             Assert.StartsWith(String.Join(",", Enumerable.Repeat("0", 12)) & ",255,", rows(1))
         End Using
+
+        ' A run longer than 32767 ticks: one channel, 33000 ticks per event.
+        Generate("1", "0", "0", "0", "0")
+        Using m = Maker()
+            Find(Of RadioButton)(m, "radioButton1").Checked = True
+            Find(Of TextBox)(m, "iterations").Text = "1"
+            Find(Of TextBox)(m, "BeatInterval").Text = "33000"
+            Assert.Equal(33000 + 1, Copy(m, "Whirling Dervish").Single().Split(","c).Length)
+        End Using
     End Sub
 
     <Fact>

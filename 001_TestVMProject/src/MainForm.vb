@@ -316,7 +316,7 @@ Public Class MainForm
         Dim graphicarray(100, 100000) As Integer
         Dim i As Integer
         Dim j2 As Integer
-        Dim timeinms As Short = 0
+        Dim timeinms As Integer = 0
 
         Dim streght As String = ""
 
@@ -424,8 +424,6 @@ Public Class MainForm
                         If (t < offLevel) Then t = offLevel
                     Next
                 Next
-                ' timeinms is a Short, so a running total above 32767 ticks raises
-                ' OverflowException here.
                 timeinms = timeinms + beatIntervalText
                 timelocal = (timelocal + 1)
                 timeoffset = timeinms
@@ -561,6 +559,10 @@ Public Class MainForm
         ' myimage2 refers to the same Bitmap as MyImage; no copy is made.
         PictureBox1.Image = myimage2
 
+        myPen.Dispose()
+        myPen2.Dispose()
+        myPen3.Dispose()
+        myPenblk.Dispose()
 
     End Sub
 
@@ -609,7 +611,11 @@ Public Class MainForm
     Sub TickFrequencyLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' Ticks mode: 50 ms ticks times 20 ticks per event gives a 1000 ms preview step.
-        timer1.Interval = (CDbl(TickFrequency.Text) * CDbl(BeatInterval.Text))
+        If UseBPM.Checked Then
+            timer1.Interval = 60000 / CDbl(bpm.Text)
+        Else
+            timer1.Interval = (CDbl(TickFrequency.Text) * CDbl(BeatInterval.Text))
+        End If
 
     End Sub
     Sub BeatIntervalLeave(ByVal sender As Object, ByVal e As System.EventArgs)
