@@ -9,6 +9,11 @@ Public Class JobTests
         Dim first = XDocument.Load(Path.Combine(Folder, "mt.xml")).Root.Element("entry")
         Assert.Equal("Whirling Dervish", first.@Name)
         Assert.Equal({"2"}, first.Elements("step")(1).Elements("channel").Select(Function(c) c.@Number))
+
+        ' The wipe numbers its steps 1 to 16 in order, the dark frames 8 and 16 among them.
+        Generate("8", "8", "8", "0", "0")
+        Dim wipe = XDocument.Load(Path.Combine(Folder, "mt.xml")).Root.Elements("entry").Last()
+        Assert.Equal(Enumerable.Range(1, 16).Select(Function(i) CStr(i)), wipe.Elements("step").Select(Function(s) s.@index))
     End Sub
 
     <Fact>

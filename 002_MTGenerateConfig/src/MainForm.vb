@@ -47,6 +47,7 @@ Public Class MainForm
 			channelwriter.WriteStartDocument()
 			channelwriter.Formatting = Formatting.Indented
 			channelwriter.Indentation = 2
+			Try
 			Dim ChannelNumCount as integer
 			Dim ChannelNum as integer
 			if GroupColors.Checked = True then
@@ -542,8 +543,9 @@ Public Class MainForm
 					writer.WriteEndElement()
 				next
 				' This step has no channel, which gives a dark frame between the two wipes.
+				ChannelNum4 = ChannelNum4 + 1
 				writer.WriteStartElement("step")
-				writer.WriteAttributeString("index", ChannelNum4 + 1)
+				writer.WriteAttributeString("index", ChannelNum4)
 				writer.WriteEndElement()				
 				
 				' This repeats the grow and shrink with the two colour codes swapped between the
@@ -606,7 +608,10 @@ Public Class MainForm
 			
 			writer.WriteEndDocument()
 			
-            writer.Close()
+			Finally
+				channelwriter.Close()
+				writer.Close()
+			End Try
 			MessageBox.Show("All Done!...Ready to go")	
 			
 		End Sub
