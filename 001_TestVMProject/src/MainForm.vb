@@ -612,7 +612,7 @@ Public Class MainForm
 
         ' Ticks mode: 50 ms ticks times 20 ticks per event gives a 1000 ms preview step.
         If UseBPM.Checked Then
-            timer1.Interval = 60000 / CDbl(bpm.Text)
+            BpmLeave(sender, e)
         Else
             timer1.Interval = (CDbl(TickFrequency.Text) * CDbl(BeatInterval.Text))
         End If
