@@ -239,9 +239,7 @@ Public Class MainForm
         Dim newpattern As New Pattern_Struct()
         ' Collection is 1-based while the list box is 0-based; both were filled in the same loop,
         ' so positions match.
-        Dim objectx As Object = patternList.Item(PatternSelect.SelectedIndex + 1)
-
-        newpattern = CType(objectx, Pattern_Struct)
+        newpattern = CType(patternList.Item(PatternSelect.SelectedIndex + 1), Pattern_Struct)
         PatternDescription.Text = newpattern.description
 
         'restart the counter (timer1 intsequence)
@@ -288,18 +286,14 @@ Public Class MainForm
         '60000 = 60 seconds (1 minute) and by 60 beats per=  1 minute ofmusic
         'so beatinterval is try the tick for 1 minute of music
         Dim beatIntervalText As String
-        Dim iterationCorrectionText As String
         Dim timing_correction As Double
 
         beatIntervalText = BeatInterval.Text
-        iterationCorrectionText = IterationCorrection.Text
 
         If UseBPM.Checked = True Then
             beatIntervalText = Int(((60000 / CDbl(tickFrequency.Text)) / CDbl(bpm.Text)))
             Dim desired_time_btwn_iterations As Double
-            Dim time_btwn_iterations_with_rounding As Double
             desired_time_btwn_iterations = (60000 / CDbl(tickFrequency.Text)) / CDbl(bpm.Text)
-            time_btwn_iterations_with_rounding = CDbl(beatIntervalText) * CDbl(tickFrequency.Text)
             ' Ticks per beat are truncated, so the lost fraction is added back once per iteration.
             ' With 50 ms ticks at 90 BPM a beat is 13.33 ticks, 13 are used, and 0.33 per step is
             ' carried.
@@ -320,8 +314,6 @@ Public Class MainForm
 
         Dim streght As String = ""
 
-        Dim moo As New Collection
-
         ' The first check resets Off to 0; the second only fires if On is still below Off, such as
         ' a negative On.
         If Int(OffValue.Text) > Int(OnValue.Text) Then
@@ -334,13 +326,11 @@ Public Class MainForm
         End If
 
         Dim newpattern As New Pattern_Struct()
-        Dim objectx As Object = patternList.Item(PatternSelect.SelectedIndex + 1)
-
-        newpattern = CType(objectx, Pattern_Struct)
+        newpattern = CType(patternList.Item(PatternSelect.SelectedIndex + 1), Pattern_Struct)
 
         Dim max_time_step As Integer = 1
         Dim timeoffset As Integer = 0
-        Dim offLevel As Object = Int(OffValue.Text)
+        Dim offLevel As Integer = Int(OffValue.Text)
         'set everything to the off value
         For j2 = 0 To 100 Step 1
             For i = 0 To 100000 Step 1
@@ -355,25 +345,20 @@ Public Class MainForm
 
         ' One pass over all steps per iteration; the tick offset keeps growing across iterations.
         For j2 = 1 To CInt(iterationsText) 'these are number of pattereations
-            Dim timelocal As Integer = 1
             For l = 1 To newpattern.steps.Count Step 1
                 If ReversePattern.Checked Then
                     ' Reverse walks the steps from last to first: with 8 steps, l = 1 reads step
                     ' 8.
                     steps = newpattern.steps.Count - l + 1
-                    Dim objectz As Object = newpattern.steps.Item(steps)
-                    stepaction = CType(objectz, Step_action_Struct) 'need to check the null object before calling this
+                    stepaction = CType(newpattern.steps.Item(steps), Step_action_Struct) 'need to check the null object before calling this
                 Else
-                    Dim objectz As Object = newpattern.steps.Item(l)
-                    stepaction = CType(objectz, Step_action_Struct) 'need to check the null object before calling this
+                    stepaction = CType(newpattern.steps.Item(l), Step_action_Struct) 'need to check the null object before calling this
                 End If
 
                 Dim channelaction As New Channel_Action_Struct
                 Dim k As Integer
                 For k = 1 To stepaction.actions.Count Step 1
-                    Dim objecty As Object = stepaction.actions.Item(k)
-
-                    channelaction = CType(objecty, Channel_Action_Struct) 'need to check the null object before calling this
+                    channelaction = CType(stepaction.actions.Item(k), Channel_Action_Struct) 'need to check the null object before calling this
                     ' max_time_step ends as the highest output channel used and sets how many rows
                     ' are copied; it starts at 1 so at least one row is written.
                     If (colorchannelmap(channelaction.channelnumber, channelaction.color) > max_time_step) Then
@@ -381,7 +366,6 @@ Public Class MainForm
                     End If
                     Dim channelnumber As Integer = channelaction.channelnumber
                     Dim hold As Integer = channelaction.Hold
-                    Dim action As String = channelaction.action
                     Dim fade As Integer
                     Dim color As Integer = channelaction.color
 
@@ -410,7 +394,7 @@ Public Class MainForm
                     Dim djb As Integer = Int((Int(beatIntervalText) * fade) / 100)
                     Dim step_size As Integer
                     If (djb > 1) Then
-                        step_size = Int((Int(OnValue.Text) - offLevel) / Int(djb))
+                        step_size = Int((Int(OnValue.Text) - offLevel) / djb)
                     Else
                         ' With a fade of one tick or less the level drops by 255 per column and is
                         ' clamped at the off level below.
@@ -425,7 +409,6 @@ Public Class MainForm
                     Next
                 Next
                 timeinms = timeinms + beatIntervalText
-                timelocal = (timelocal + 1)
                 timeoffset = timeinms
             Next
             If UseBPM.Checked Then
@@ -440,7 +423,6 @@ Public Class MainForm
 
         Dim a As Integer
 
-        j2 = 1
         For j2 = 1 To max_time_step Step 1
             For a = 1 To timeinms Step 1
 
