@@ -310,9 +310,9 @@ Public Class MainForm
         Dim graphicarray(100, 100000) As Integer
         Dim i As Integer
         Dim j2 As Integer
-        Dim timeinms As Integer = 0
+        Dim timeinticks As Integer = 0
 
-        Dim streght As String = ""
+        Dim clipboardText As String = ""
 
         ' The first check resets Off to 0; the second only fires if On is still below Off, such as
         ' a negative On.
@@ -328,7 +328,7 @@ Public Class MainForm
         Dim newpattern As New Pattern_Struct()
         newpattern = CType(patternList.Item(PatternSelect.SelectedIndex + 1), Pattern_Struct)
 
-        Dim max_time_step As Integer = 1
+        Dim max_output_channel As Integer = 1
         Dim timeoffset As Integer = 0
         Dim offLevel As Integer = Int(OffValue.Text)
         'set everything to the off value
@@ -359,10 +359,10 @@ Public Class MainForm
                 Dim k As Integer
                 For k = 1 To stepaction.actions.Count Step 1
                     channelaction = CType(stepaction.actions.Item(k), Channel_Action_Struct) 'need to check the null object before calling this
-                    ' max_time_step ends as the highest output channel used and sets how many rows
-                    ' are copied; it starts at 1 so at least one row is written.
-                    If (colorchannelmap(channelaction.channelnumber, channelaction.color) > max_time_step) Then
-                        max_time_step = colorchannelmap(channelaction.channelnumber, channelaction.color)
+                    ' max_output_channel sets how many rows are copied; it starts at 1 so at least
+                    ' one row is written.
+                    If (colorchannelmap(channelaction.channelnumber, channelaction.color) > max_output_channel) Then
+                        max_output_channel = colorchannelmap(channelaction.channelnumber, channelaction.color)
                     End If
                     Dim channelnumber As Integer = channelaction.channelnumber
                     Dim hold As Integer = channelaction.Hold
@@ -391,10 +391,10 @@ Public Class MainForm
                     ' Fade length in ticks: 20 ticks at fade 25 gives 5, and step_size (255 - 0) /
                     ' 5 = 51 yields 255, 204, 153, 102, 51, 0. The first fade column is the last
                     ' hold column, written with the same On value.
-                    Dim djb As Integer = Int((Int(beatIntervalText) * fade) / 100)
+                    Dim fade_ticks As Integer = Int((Int(beatIntervalText) * fade) / 100)
                     Dim step_size As Integer
-                    If (djb > 1) Then
-                        step_size = Int((Int(OnValue.Text) - offLevel) / djb)
+                    If (fade_ticks > 1) Then
+                        step_size = Int((Int(OnValue.Text) - offLevel) / fade_ticks)
                     Else
                         ' With a fade of one tick or less the level drops by 255 per column and is
                         ' clamped at the off level below.
@@ -402,14 +402,14 @@ Public Class MainForm
                     End If
                     Dim t As Integer
                     t = Int(OnValue.Text)
-                    For b = 0 To djb Step 1
+                    For b = 0 To fade_ticks Step 1
                         graphicarray(colorchannelmap(channelnumber, color), b + timeoffset + hold) = t
                         t = t - step_size
                         If (t < offLevel) Then t = offLevel
                     Next
                 Next
-                timeinms = timeinms + beatIntervalText
-                timeoffset = timeinms
+                timeinticks = timeinticks + beatIntervalText
+                timeoffset = timeinticks
             Next
             If UseBPM.Checked Then
                 ' With 8 steps and a 0.33 tick correction, Int(2.67) adds 2 ticks before the next
@@ -418,28 +418,28 @@ Public Class MainForm
             Else
                 timeoffset += Int(IterationCorrection.Text)
             End If
-            timeinms = timeoffset
+            timeinticks = timeoffset
         Next
 
         Dim a As Integer
 
-        For j2 = 1 To max_time_step Step 1
-            For a = 1 To timeinms Step 1
+        For j2 = 1 To max_output_channel Step 1
+            For a = 1 To timeinticks Step 1
 
 
                 If InvertOnOff.Checked = True Then 'invert colors
                     ' Mirrors each level between On and Off: with On 255 and Off 0, 204 becomes
                     ' 51.
-                    streght = streght & CStr((Int(OnValue.Text) - graphicarray(j2, a)) + offLevel) & ","
+                    clipboardText = clipboardText & CStr((Int(OnValue.Text) - graphicarray(j2, a)) + offLevel) & ","
                 Else
-                    streght = streght & graphicarray(j2, a) & ","
+                    clipboardText = clipboardText & graphicarray(j2, a) & ","
                 End If
             Next
 
             ' Each row ends with a 0 and CRLF, so the text handed to the clipboard is never empty.
-            streght = streght & "0" & vbCrLf
+            clipboardText = clipboardText & "0" & vbCrLf
         Next
-        Clipboard.SetText(streght)
+        Clipboard.SetText(clipboardText)
     End Sub
 
     Sub RadioButton1CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
