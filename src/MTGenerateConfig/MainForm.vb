@@ -9,12 +9,9 @@ Public Class MainForm
 		''' </summary>
 		Public Sub WriteDefaultChannel(writer as XmlTextWriter, ChannelNum as integer, color as integer, hold as Integer, fade as integer)
 		 
-			Dim strData as String 	
-			' The integer becomes its decimal text through implicit conversion. The colour, hold
-			' and fade values below are converted the same way.
-			strData = ChannelNum
+			' The integers become their decimal text through implicit conversion.
 			writer.WriteStartElement("channel")
-			writer.WriteAttributeString("Number", strData)
+			writer.WriteAttributeString("Number", ChannelNum)
 			writer.WriteStartElement("action")
 			writer.WriteString("On")
 			writer.WriteEndElement()
