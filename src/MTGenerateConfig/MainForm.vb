@@ -165,7 +165,7 @@ Public Class MainForm
 			channelwriter.WriteEndDocument()
             channelwriter.Close()			
 
-			Dim ChannelNum1, ChannelNum2, ChannelNum3,ChannelNum4 as integer
+			Dim ChannelNum1, ChannelNum2, StepIndex,WipeStepIndex as integer
 			
 			
 			writer.WriteComment("Comments: Created witih MTGenerateConfig V1.1")
@@ -369,18 +369,18 @@ Public Class MainForm
 			writer.WriteAttributeString("Description", "Bounce around the circle")
 			' The running index advances twice per pair. With 8 channels, steps 1-8 light 1, 5, 2,
 			' 6, 3, 7, 4, 8.
-			ChannelNum3= 0
+			StepIndex= 0
 			ChannelNum = NumberWhite.Text/2
 			for ChannelNum1 = 1 to ChannelNum
 				if ChannelNum1 + ChannelNum <= NumberWhite.Text then
-					ChannelNum3 = ChannelNum3 + 1
+					StepIndex = StepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum3)
+					writer.WriteAttributeString("index", StepIndex)
 					WriteDefaultChannel(writer,ChannelNum1,1,75,35)					
 					writer.WriteEndElement()
-					ChannelNum3 = ChannelNum3 + 1
+					StepIndex = StepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum3)
+					writer.WriteAttributeString("index", StepIndex)
 					WriteDefaultChannel(writer,ChannelNum1 + ChannelNum,1,75,35)
 					writer.WriteEndElement()
 				end if
@@ -392,11 +392,11 @@ Public Class MainForm
 			writer.WriteAttributeString("Description", "Tip: multiply your BPM by 2,4,OR 8 for a cool effect with this one")
 			' The step count is white × red. The first step of each block shows a white wedge
 			' together with red 1, and the remaining reds follow one step each.
-			ChannelNum3 = 0
+			StepIndex = 0
 			for ChannelNum = 1 to NumberWhite.Text
-				ChannelNum3 = ChannelNum3 + 1
+				StepIndex = StepIndex + 1
 				writer.WriteStartElement("step")
-				writer.WriteAttributeString("index", ChannelNum3)
+				writer.WriteAttributeString("index", StepIndex)
 				' The white hold and fade scale with the white count. With 8 channels that is a
 				' hold of 400 and a fade of 1200.
 				WriteDefaultChannel(writer,ChannelNum,1,NumberWhite.Text * 50,NumberWhite.Text * 150)
@@ -405,9 +405,9 @@ Public Class MainForm
 				' With a red count below 2 this loop does not run, and each step carries only the
 				' white wedge and red 1.
 				for ChannelNum1 = 2 to NumberRed.Text
-					ChannelNum3 = ChannelNum3 + 1
+					StepIndex = StepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum3)
+					writer.WriteAttributeString("index", StepIndex)
 					WriteDefaultChannel(writer,ChannelNum1,2,50,300)	
 					writer.WriteEndElement()
 				next
@@ -485,7 +485,7 @@ Public Class MainForm
 			
 			' Step indexes for the wipe run on across all four phases, so the counter is set
 			' before the first one.
-			ChannelNum4 = 0
+			WipeStepIndex = 0
 			'now lets add the yin yang wipe
 			If NumberRed.Text = NumberGreen.Text Then
 				writer.WriteStartElement("entry")
@@ -493,9 +493,9 @@ Public Class MainForm
 				writer.WriteAttributeString("Description", "L00k")
 				ChannelNum = NumberRed.Text/2
 				for ChannelNum1 = 1 to ChannelNum
-					ChannelNum4 = ChannelNum4 + 1
+					WipeStepIndex = WipeStepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum4)
+					writer.WriteAttributeString("index", WipeStepIndex)
 					for ChannelNum2 = 1 to ChannelNum1
 						'first turn on the first half, start with the same index
 						if ChannelNum2 <= NumberRed.Text then
@@ -518,9 +518,9 @@ Public Class MainForm
 				' 8 channels it lights red 2-4 with green 6-8, then red 3-4 with green 7-8, then
 				' red 4 with green 8.
 				for ChannelNum1 = 2 to ChannelNum
-					ChannelNum4 = ChannelNum4 + 1
+					WipeStepIndex = WipeStepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum4)
+					writer.WriteAttributeString("index", WipeStepIndex)
 					for ChannelNum2 = ChannelNum1 to ChannelNum
 						'first turn on the first half, start with the same index
 						if ChannelNum2 <= NumberRed.Text then
@@ -540,17 +540,17 @@ Public Class MainForm
 					writer.WriteEndElement()
 				next
 				' This step has no channel, which gives a dark frame between the two wipes.
-				ChannelNum4 = ChannelNum4 + 1
+				WipeStepIndex = WipeStepIndex + 1
 				writer.WriteStartElement("step")
-				writer.WriteAttributeString("index", ChannelNum4)
+				writer.WriteAttributeString("index", WipeStepIndex)
 				writer.WriteEndElement()				
 				
 				' This repeats the grow and shrink with the two colour codes swapped between the
 				' halves.
 				for ChannelNum1 = 1 to ChannelNum
-					ChannelNum4 = ChannelNum4 + 1
+					WipeStepIndex = WipeStepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum4)
+					writer.WriteAttributeString("index", WipeStepIndex)
 					for ChannelNum2 = 1 to ChannelNum1
 						'first turn on the first half, start with the same index
 						if ChannelNum2 <= NumberRed.Text then
@@ -571,9 +571,9 @@ Public Class MainForm
 				next
 				
 				for ChannelNum1 = 2 to ChannelNum
-					ChannelNum4 = ChannelNum4 + 1
+					WipeStepIndex = WipeStepIndex + 1
 					writer.WriteStartElement("step")
-					writer.WriteAttributeString("index", ChannelNum4)
+					writer.WriteAttributeString("index", WipeStepIndex)
 					for ChannelNum2 = ChannelNum1 to ChannelNum
 						'first turn on the first half, start with the same index
 						if ChannelNum2 <= NumberRed.Text then
@@ -593,7 +593,7 @@ Public Class MainForm
 					writer.WriteEndElement()
 				next
 				writer.WriteStartElement("step")
-				writer.WriteAttributeString("index", ChannelNum4 + 1)
+				writer.WriteAttributeString("index", WipeStepIndex + 1)
 				writer.WriteEndElement()								
 				
 				writer.WriteEndElement()
