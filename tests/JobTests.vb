@@ -46,11 +46,11 @@ Public Class JobTests
         Generate("8", "8", "8", "0", "0")
         Using m = Maker()
             m.Timer1Tick(Nothing, EventArgs.Empty)
-            Assert.Equal("1", Find(Of TextBox)(m, "test").Text)
+            Assert.Equal("1", Find(Of TextBox)(m, "StepNumber").Text)
             Assert.True(Lit(m, 22.5))
             Assert.False(Lit(m, 67.5))
             m.Timer1Tick(Nothing, EventArgs.Empty)
-            Assert.Equal("2", Find(Of TextBox)(m, "test").Text)
+            Assert.Equal("2", Find(Of TextBox)(m, "StepNumber").Text)
             Assert.True(Lit(m, 67.5))
         End Using
     End Sub

@@ -35,7 +35,7 @@ Public Class MakerTests
     Public Sub PreviewStepCounterWrapsAtEachPatternsOwnStepCount()
         Generate("8", "8", "8", "0", "0")
         Using m = Maker()
-            Dim counter = Find(Of TextBox)(m, "test")
+            Dim counter = Find(Of TextBox)(m, "StepNumber")
             ' Around and Back has 15 steps, Whirling Dervish 8.
             Find(Of ListBox)(m, "PatternSelect").SelectedItem = "Around and Back"
             For i = 1 To 15

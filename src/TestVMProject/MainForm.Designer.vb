@@ -40,7 +40,7 @@ Partial Class MainForm
         Me.PatternDescription = New System.Windows.Forms.TextBox()
         Me.pictureBox1 = New System.Windows.Forms.PictureBox()
         Me.timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.test = New System.Windows.Forms.TextBox()
+        Me.StepNumber = New System.Windows.Forms.TextBox()
         Me.IterationCorrection = New System.Windows.Forms.TextBox()
         Me.label2 = New System.Windows.Forms.Label()
         Me.groupBox1 = New System.Windows.Forms.GroupBox()
@@ -190,13 +190,13 @@ Partial Class MainForm
         '
         AddHandler Me.timer1.Tick, AddressOf Me.Timer1Tick
         '
-        'test
+        'StepNumber
         '
-        Me.test.Location = New System.Drawing.Point(467, 156)
-        Me.test.Name = "test"
-        Me.test.ReadOnly = True
-        Me.test.Size = New System.Drawing.Size(52, 20)
-        Me.test.TabIndex = 31
+        Me.StepNumber.Location = New System.Drawing.Point(467, 156)
+        Me.StepNumber.Name = "StepNumber"
+        Me.StepNumber.ReadOnly = True
+        Me.StepNumber.Size = New System.Drawing.Size(52, 20)
+        Me.StepNumber.TabIndex = 31
         '
         'IterationCorrection
         '
@@ -417,7 +417,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.label3)
         Me.Controls.Add(Me.label2)
         Me.Controls.Add(Me.IterationCorrection)
-        Me.Controls.Add(Me.test)
+        Me.Controls.Add(Me.StepNumber)
         Me.Controls.Add(Me.pictureBox1)
         Me.Controls.Add(Me.PatternDescription)
         Me.Controls.Add(Me.PatternSelect)
@@ -462,7 +462,7 @@ Partial Class MainForm
     Private groupBox1 As System.Windows.Forms.GroupBox
     Private label2 As System.Windows.Forms.Label
     Private IterationCorrection As System.Windows.Forms.TextBox
-    Private test As System.Windows.Forms.TextBox
+    Private StepNumber As System.Windows.Forms.TextBox
     Private timer1 As System.Windows.Forms.Timer
     Private pictureBox1 As System.Windows.Forms.PictureBox
     Private OverRideHold As System.Windows.Forms.TextBox

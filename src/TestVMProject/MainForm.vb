@@ -523,7 +523,7 @@ Public Class MainForm
 
             End If
         Next
-        test.Text = timerk
+        StepNumber.Text = timerk
 
         ' timerk is not reset when the selection changes; forward mode wraps to 1 once it passes
         ' the new step count.
