@@ -481,13 +481,11 @@ Public Class MainForm
         'it is set to be complete
         Dim j As Integer
 
-        Dim myPen As New Pen(Color.White, 3)
         Dim myBrush2 As Brush = Brushes.White
 
         Dim myPen2 As New Pen(Color.Green, 5)
         Dim myPen3 As New Pen(Color.Red, 5)
 
-        Dim myPenblk As New Pen(Color.Black, 3)
         Dim myBrush As Brush = Brushes.Black
         If InvertOnOff.Checked Then
 
@@ -541,10 +539,8 @@ Public Class MainForm
         ' myimage2 refers to the same Bitmap as MyImage; no copy is made.
         PictureBox1.Image = myimage2
 
-        myPen.Dispose()
         myPen2.Dispose()
         myPen3.Dispose()
-        myPenblk.Dispose()
 
     End Sub
 
