@@ -163,7 +163,6 @@ Public Class MainForm
 			' Both branches open "Channels", so this single close serves either layout.
 			channelwriter.WriteEndElement()
 			channelwriter.WriteEndDocument()
-            channelwriter.Close()			
 
 			Dim ChannelNum1, ChannelNum2, StepIndex,WipeStepIndex as integer
 			
